@@ -33,6 +33,7 @@ Public Class Form1
             Else
                 Call Me.Close()
             End If
+            Exit Sub
         End If
         If boxRun.Checked Then
             Shell(path + " /AUTO")
