@@ -304,6 +304,8 @@ Public Class Form1
         'we're extra careful here and proceed only if there was no error 
         Dim theResponse As System.Net.HttpWebResponse
         Dim theRequest As System.Net.HttpWebRequest
+        'default form instances are per thread: read the proxy settings made on the form's thread
+        Dim ProxySettings As ProxySettings = CType(Me.Invoke(New Func(Of ProxySettings)(Function() My.Forms.ProxySettings)), ProxySettings)
         Try
             theRequest = DirectCast(System.Net.WebRequest.Create(txtFileName.Text), System.Net.HttpWebRequest)
             If ProxySettings.boxUseProxy.Checked Then
