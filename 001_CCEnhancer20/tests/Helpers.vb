@@ -18,14 +18,18 @@ Public MustInherit Class ProgramFolder
     Protected Shared ReadOnly Host As RulesHost.RulesHost = StartHost()
     Protected Const RunKey As String = "HKEY_LOCAL_MACHINE\Software\Microsoft\Windows\CurrentVersion\Run"
 
-    'What the tests answer to a message box, what the boxes said, and the folder chosen in the folder dialog.
-    Protected Answer As DialogResult = DialogResult.No
+    'What the message boxes said (each is answered No, or OK), the folder chosen in the folder dialog, and
+    'what is done in the Proxy Settings dialog.
     Protected ReadOnly Boxes As New List(Of String)
     Protected ChosenFolder As String
+    Protected ProxyDialog As Action(Of ProxySettings)
 
     Private Shared Function StartHost() As RulesHost.RulesHost
         Dim started As New RulesHost.RulesHost(Served, 0)
         started.Start()
+        'Form1 leaves the confirm.txt response open, which holds a connection to the proxy until the program
+        'ends; the tests start the program many times in one process.
+        ServicePointManager.DefaultConnectionLimit = 100
         WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", started.Port)
         Return started
     End Function
@@ -91,7 +95,9 @@ Public MustInherit Class ProgramFolder
             Dim privateField = Function(owner As Object, name As String) owner.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner)
             If open.GetType().Name = "MessageBoxForm" Then
                 Boxes.Add(CStr(privateField(open, "msgbox_text")))
-                open.DialogResult = Answer
+                open.DialogResult = DialogResult.No
+            ElseIf TypeOf open Is ProxySettings Then
+                ProxyDialog(CType(open, ProxySettings))
             ElseIf open.GetType().Name = "DialogForm" Then
                 Dim dialog = CType(privateField(open, "owner"), FolderBrowserDialog)
                 dialog.SelectedPath = ChosenFolder

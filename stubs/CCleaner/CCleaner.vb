@@ -2,7 +2,9 @@
 'each start and its arguments to CCleaner.log beside itself, and exits.
 Module Program
     Sub Main(ByVal args As String())
-        IO.File.AppendAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CCleaner.log"),
-            "started with: " & String.Join(" ", args) & Environment.NewLine)
+        'CCEnhancer starts it by a path joined with a backslash, which Mono does not take for a separator.
+        Dim location As String = Reflection.Assembly.GetExecutingAssembly().Location
+        Dim folder As String = location.Substring(0, location.LastIndexOfAny({"/"c, "\"c}) + 1)
+        IO.File.AppendAllText(folder & "CCleaner.log", "started with: " & String.Join(" ", args) & Environment.NewLine)
     End Sub
 End Module
