@@ -1,6 +1,6 @@
 'Stand-in for one member of Visual Basic's run-time library that fails under Mono here:
-'My.Computer.FileSystem.DeleteFile(file, showUI, recycle) deletes a folder of the file's name instead of the
-'file ("Could not find directory ...\winapp2.ini"). It is built into CCEnhancer: My.Computer.FileSystem gives
+'My.Computer.FileSystem.DeleteFile(file, showUI, recycle) looks for a folder of the file's name instead of the
+'file and fails ("Could not find directory ...\winapp2.ini"). It is built into CCEnhancer: My.Computer.FileSystem gives
 'this class, which hands the calls that Form1 makes to Microsoft.VisualBasic.FileIO.FileSystem, where they work.
 Namespace My
     Partial Friend Class MyComputer
