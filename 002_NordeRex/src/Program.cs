@@ -44,6 +44,7 @@ namespace NordeRex
                 // Appends, so any start message written earlier stays in the log ahead of the
                 // error.
                 File.AppendAllText(logPath, "ERROR: " + ex.Message + "\n" + ex.StackTrace);
+                Environment.ExitCode = 1;
             }
         }
     }
