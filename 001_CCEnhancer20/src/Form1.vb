@@ -86,7 +86,7 @@ Public Class Form1
         'it's used for progress report
         Label3.Text = "File Size: " & Math.Round((length / 1024), 2) & " KB"
         Label5.Text = "Downloading: " & txtFileName.Text
-        Label4.Text = "Downloaded " & Math.Round((position / 1024), 2) & " KB of " & Math.Round((length / 1024), 2) & "KB (" & CStr(ProgressBar1.Value) & "%)"
+        Label4.Text = "Downloaded " & Math.Round((position / 1024), 2) & " KB of " & Math.Round((length / 1024), 2) & "KB (" & CStr(percent) & "%)"
         If speed = -1 Then
             Label2.Text = "Speed: calculating..."
         Else
@@ -267,6 +267,7 @@ Public Class Form1
                 Exit Sub
             End Try
         End Try
+        theResponse.Close()
 
         If ProcessRunning("ccleaner") = True Then
             Dim ProcessList() As Process = System.Diagnostics.Process.GetProcessesByName("ccleaner")
@@ -340,46 +341,52 @@ Public Class Form1
         Dim sw As New Stopwatch
         Dim bytesPersec As Double = -1
         Dim counter As Integer = 0
+        Dim bytesCounted As Integer = 0
 
-        While True
-            If Me.BackgroundWorker1.CancellationPending = True Then
-                Exit While
-            Else
-                'find out bytesPersec
-                sw.Start()
-
-                Dim bytes() As Byte = New Byte(4095) {}
-                Dim bytesRead As Integer
-                'read bytes
-                bytesRead = theResponse.GetResponseStream().Read(bytes, 0, bufferSize)
-
-                'increment bytesTotal, this is used to determine our percentage
-                bytesTotal += bytesRead
-                percent = bytesTotal * 100 / FileSize
-
-                'tell the form how many bytes and percent has been downloaded
-                Me.Invoke(New ChangeTextsSafe(AddressOf ChangeTexts), FileSize, bytesTotal, percent, bytesPersec)
-
-                If bytesRead = 0 Then
+        Try
+            While True
+                If Me.BackgroundWorker1.CancellationPending = True Then
                     Exit While
-                End If
+                Else
+                    'find out bytesPersec
+                    sw.Start()
 
-                'write to file
-                writeStream.Write(bytes, 0, bytesRead)
+                    Dim bytes() As Byte = New Byte(4095) {}
+                    Dim bytesRead As Integer
+                    'read bytes
+                    bytesRead = theResponse.GetResponseStream().Read(bytes, 0, bufferSize)
 
-                'calculating bytesPersec
-                sw.Stop()
-                counter += 1
-                If counter >= 5 Then 'calculate every 5 cycles
-                    bytesPersec = 20480 / (sw.ElapsedMilliseconds / 1000)
-                    sw.Reset()
-                    counter = 0
+                    'increment bytesTotal, this is used to determine our percentage
+                    bytesTotal += bytesRead
+                    If FileSize > 0 Then percent = bytesTotal * 100 / FileSize
+
+                    'tell the form how many bytes and percent has been downloaded
+                    Me.Invoke(New ChangeTextsSafe(AddressOf ChangeTexts), FileSize, bytesTotal, percent, bytesPersec)
+
+                    If bytesRead = 0 Then
+                        Exit While
+                    End If
+
+                    'write to file
+                    writeStream.Write(bytes, 0, bytesRead)
+
+                    'calculating bytesPersec
+                    sw.Stop()
+                    counter += 1
+                    bytesCounted += bytesRead
+                    If counter >= 5 Then 'calculate every 5 cycles
+                        bytesPersec = bytesCounted / sw.Elapsed.TotalSeconds
+                        sw.Reset()
+                        counter = 0
+                        bytesCounted = 0
+                    End If
                 End If
-            End If
-        End While
-        'finish writing to file
-        theResponse.GetResponseStream.Close()
-        writeStream.Close()
+            End While
+        Finally
+            'finish writing to file
+            theResponse.GetResponseStream.Close()
+            writeStream.Close()
+        End Try
 
         'unless BackgroundWorker1.CancellationPending became True, download has completed
         If BackgroundWorker1.CancellationPending = True Then
@@ -445,6 +452,7 @@ Public Class Form1
                     Exit Sub
                 End Try
             End Try
+            theResponse.Close()
             whereToSave = folderName + "\winapp2.ini"
             txtFileName.Enabled = False
             btnDownload.Enabled = False
