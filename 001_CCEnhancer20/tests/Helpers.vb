@@ -27,9 +27,6 @@ Public MustInherit Class ProgramFolder
     Private Shared Function StartHost() As RulesHost.RulesHost
         Dim started As New RulesHost.RulesHost(Served, 0)
         started.Start()
-        'Form1 leaves the confirm.txt response open, which holds a connection to the proxy until the program
-        'ends; the tests start the program many times in one process.
-        ServicePointManager.DefaultConnectionLimit = 100
         WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", started.Port)
         Return started
     End Function
