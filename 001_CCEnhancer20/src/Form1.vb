@@ -235,7 +235,7 @@ Public Class Form1
             End Try
         End If
     End Sub
-    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDownload.Click
+    Private Sub btnDownload_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDownload.Click
         Me.Cursor = Cursors.WaitCursor
         Try
             theRequest = DirectCast(System.Net.WebRequest.Create("http://content.ruleshost.example/files/confirm.txt"), System.Net.HttpWebRequest)
