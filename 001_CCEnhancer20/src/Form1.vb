@@ -125,7 +125,7 @@ Public Class Form1
                 Try
                     Dim objReader As New IO.StreamReader(config)
                     Do While objReader.Peek() > -1
-                        Dim Line = objReader.ReadLine().ToString
+                        Dim Line = objReader.ReadLine()
                         If Line = "RunEXE:True" Then
                             boxRun.Checked = True
                         End If
@@ -180,9 +180,7 @@ Public Class Form1
                 End If
             End If
             If My.Computer.FileSystem.FileExists(winapp) Then
-                Dim GetLastModifiedTime As Date
-                GetLastModifiedTime = System.IO.File.GetLastWriteTime(winapp)
-                txtLast.Text = "Rules Last Updated: " & GetLastModifiedTime
+                txtLast.Text = "Rules Last Updated: " & System.IO.File.GetLastWriteTime(winapp)
             Else
                 txtLast.Text = "The rules have not been downloaded yet."
                 DeleteCustomRulesToolStripMenuItem.Visible = False
@@ -351,7 +349,7 @@ Public Class Form1
                     'find out bytesPersec
                     sw.Start()
 
-                    Dim bytes() As Byte = New Byte(4095) {}
+                    Dim bytes() As Byte = New Byte(bufferSize - 1) {}
                     Dim bytesRead As Integer
                     'read bytes
                     bytesRead = theResponse.GetResponseStream().Read(bytes, 0, bufferSize)
