@@ -31,10 +31,6 @@ Public Class RulesHost
         accepting.Start()
     End Sub
 
-    Public Sub [Stop]()
-        listener.Stop()
-    End Sub
-
     Private Sub Accept()
         Try
             Do
@@ -42,7 +38,7 @@ Public Class RulesHost
                 ThreadPool.QueueUserWorkItem(Sub() Answer(client))
             Loop
         Catch ex As SocketException
-            'stopped
+            'the listener was closed
         Catch ex As ObjectDisposedException
         End Try
     End Sub
